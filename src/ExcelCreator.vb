@@ -1,0 +1,32 @@
+Imports C1.Win.C1FlexGrid
+Public Class ExcelCreator
+    Private y As New SaveFileDialog
+    Dim dateiname As String = ""
+    Sub New()
+
+    End Sub
+
+    Sub excelExport(ByVal fgE As C1FlexGrid)
+        ' Clearing fixed rows and columns exports the headers as data; the caller's grid keeps
+        ' this change.
+        fgE.Rows.Fixed = 0
+        fgE.Cols.Fixed = 0
+        Try
+            y.Filter = "(*.XLS)|*.XLS"
+            If y.ShowDialog = Windows.Forms.DialogResult.OK Then
+
+                fgE.SaveGrid(y.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                dateiname = y.FileName
+                Process.Start(dateiname)
+            End If
+        Catch
+            ' Every exception ends here with this column-count hint, including one from opening
+            ' the saved file.
+            MsgBox("Fehler beim Excelexport: Vermutlich müssen Sie die Anzahl der Jahre bei der Berechnung verringern, da zuviel Spalten vorhanden sind.", MsgBoxStyle.OkOnly)
+            Exit Sub
+        End Try
+
+
+    End Sub
+
+End Class
