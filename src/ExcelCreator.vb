@@ -17,7 +17,7 @@ Public Class ExcelCreator
 
                 fgE.SaveGrid(y.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
                 dateiname = y.FileName
-                Process.Start(dateiname)
+                MitStandardprogrammÖffnen(dateiname)
             End If
         Catch
             ' Every exception ends here with this column-count hint, including one from opening

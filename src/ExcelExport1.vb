@@ -46,7 +46,7 @@ tag:    Try
         ps.MarginHeader = 0.3
         ps.MarginFooter = 0.1
         book.Save(Speicherort + ".xls")
-        System.Diagnostics.Process.Start(Speicherort + ".xls")
+        MitStandardprogrammÖffnen(Speicherort + ".xls")
 
         fg.Rows.Fixed = 1
         fg.Cols.Fixed = 1

@@ -75,7 +75,7 @@ Hier:
             Try
                 nochmal = False
                 pdf.Save(Pdf_Speicherort & ".pdf")
-                Process.Start(Pdf_Speicherort & ".pdf")
+                MitStandardprogrammÖffnen(Pdf_Speicherort & ".pdf")
             Catch
                 nochmal = True
                 nummer = nummer + 1

@@ -469,8 +469,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click
-        ' True waits until the F1 keystroke has been processed by the focused control.
-        My.Computer.Keyboard.SendKeys("{F1}", True)
+        ' Opens HelpProvider1's help file directly: Mono's HelpProvider never opens it, and Mono
+        ' sends the keystroke {F1} as the letter p.
+        Help.ShowHelp(Me, HelpProvider1.HelpNamespace)
 
     End Sub
 

@@ -221,7 +221,7 @@ Partial Public Class Form1
     Private Sub WwwdalberacomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WwwdalberacomToolStripMenuItem.Click
 
         Try
-            System.Diagnostics.Process.Start("http://www.vendor.example")
+            MitStandardprogrammÖffnen("http://www.vendor.example")
         Catch
         End Try
     End Sub

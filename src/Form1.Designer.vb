@@ -323,6 +323,7 @@ Partial Class Form1
         '
         Me.HilfeToolStripMenuItem.Name = "HilfeToolStripMenuItem"
         Me.HilfeToolStripMenuItem.ShortcutKeyDisplayString = "F1"
+        Me.HilfeToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F1
         Me.HilfeToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
         Me.HilfeToolStripMenuItem.Text = "Hilfe"
         '

@@ -23,4 +23,17 @@ Module Module1
     Public Fußtext As String = "© www.syvibex-soft.com"
     Public Vollversion As Boolean = True
 
+    ''' <summary>
+    ''' Opens a file or web address with the desktop's program for it. Mono's Process.Start of a
+    ''' document never reaches xdg-open, so under Unix xdg-open is started directly, with the
+    ''' path's backslashes turned into slashes.
+    ''' </summary>
+    Public Sub MitStandardprogrammÖffnen(ByVal Pfad As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & Pfad.Replace("\", "/") & """")
+        Else
+            Process.Start(Pfad)
+        End If
+    End Sub
+
 End Module

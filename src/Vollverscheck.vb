@@ -4,11 +4,8 @@ Imports Microsoft.VisualBasic
 Module Vollverscheck
 
 
-    Public Vollversion As Boolean = True
-    Public Vers As Integer
     Dim i As Integer
     Dim VersUpdateende As Integer
-    Public Reg(7)
     Public prompt As String
     Public reply
     Public Pfad As String
@@ -16,7 +13,6 @@ Module Vollverscheck
     Public dat1 As DateTime
     Public dat2 As DateTime
     Public dat4 As DateTime
-    Public appdatapath As String
 
     Public Sub Vollversionscheck()
         Dim datpfad As String
@@ -127,7 +123,6 @@ Module Vollverscheck
             VersUpdateende = Val(Str(Reg(5))) + updatezusatz
 
 
-            ' Vers is not assigned in this module, so it must be set before this call.
             If VersUpdateende < Vers Then
                 prompt = "Sie arbeiten mit der Version " & Str(Vers) & "  . Sie haben nur ein Nutzungsrecht bis zur Version " & Str(VersUpdateende) & " .Daher ist eine Nutzung dieser neueren Version nicht mehr möglich. Das Programm wechselt in den Testmodus. Sie können aber eine aktuelle Version des Programms erwerben. Betätigen Sie dazu den Bestell-Button auf der Startbildschirmseite."
                 reply = MsgBox(prompt, MsgBoxStyle.OkOnly, "OK")
