@@ -173,30 +173,32 @@ Namespace C1.Win.C1FlexGrid
         End Property
     End Class
 
-    Public Class RowCollection
-        Private ReadOnly _grid As C1FlexGrid
-        Friend ReadOnly List As New List(Of Row)
+    ''' <summary>What rows and columns share: the list, indexing, the count and the fixed count.</summary>
+    Public MustInherit Class GridVectorCollection(Of T)
+        Protected ReadOnly _grid As C1FlexGrid
+        Friend ReadOnly List As New List(Of T)
         Private _fixed As Integer = 1
-        Private _defaultSize As Integer = 18
 
         Friend Sub New(ByVal grid As C1FlexGrid)
             _grid = grid
         End Sub
 
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Row
+        Default Public ReadOnly Property Item(ByVal index As Integer) As T
             Get
                 Return List(index)
             End Get
         End Property
 
-        Public Property Count As Integer
+        Protected MustOverride Function NewItem() As T
+
+        Public Overridable Property Count As Integer
             Get
                 Return List.Count
             End Get
             Set(ByVal value As Integer)
                 If value < List.Count Then List.RemoveRange(value, List.Count - value)
                 While List.Count < value
-                    List.Add(New Row(_grid, _grid.Cols.Count))
+                    List.Add(NewItem())
                 End While
                 _grid.LayoutChanged()
             End Set
@@ -211,6 +213,19 @@ Namespace C1.Win.C1FlexGrid
                 _grid.LayoutChanged()
             End Set
         End Property
+    End Class
+
+    Public Class RowCollection
+        Inherits GridVectorCollection(Of Row)
+        Private _defaultSize As Integer = 18
+
+        Friend Sub New(ByVal grid As C1FlexGrid)
+            MyBase.New(grid)
+        End Sub
+
+        Protected Overrides Function NewItem() As Row
+            Return New Row(_grid, _grid.Cols.Count)
+        End Function
 
         Public Property DefaultSize As Integer
             Get
@@ -224,44 +239,27 @@ Namespace C1.Win.C1FlexGrid
     End Class
 
     Public Class ColumnCollection
-        Private ReadOnly _grid As C1FlexGrid
-        Friend ReadOnly List As New List(Of Column)
-        Private _fixed As Integer = 1
+        Inherits GridVectorCollection(Of Column)
 
         Friend Sub New(ByVal grid As C1FlexGrid)
-            _grid = grid
+            MyBase.New(grid)
         End Sub
 
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Column
-            Get
-                Return List(index)
-            End Get
-        End Property
+        Protected Overrides Function NewItem() As Column
+            Return New Column(_grid, List.Count)
+        End Function
 
-        Public Property Count As Integer
+        ''' <summary>Every row's cells follow the column count.</summary>
+        Public Overrides Property Count As Integer
             Get
-                Return List.Count
+                Return MyBase.Count
             End Get
             Set(ByVal value As Integer)
-                If value < List.Count Then List.RemoveRange(value, List.Count - value)
-                While List.Count < value
-                    List.Add(New Column(_grid, List.Count))
-                End While
+                MyBase.Count = value
                 For Each r As Row In _grid.Rows.List
                     ReDim Preserve r.Data(value - 1)
                     ReDim Preserve r.Styles(value - 1)
                 Next
-                _grid.LayoutChanged()
-            End Set
-        End Property
-
-        Public Property Fixed As Integer
-            Get
-                Return _fixed
-            End Get
-            Set(ByVal value As Integer)
-                _fixed = value
-                _grid.LayoutChanged()
             End Set
         End Property
     End Class

@@ -84,17 +84,20 @@ Namespace C1.C1Preview
 
         Public ReadOnly Property RowGroups(ByVal first As Integer, ByVal count As Integer) As TableGroup
             Get
-                RowGroupList.Add(New TableGroup(first, count))
-                Return RowGroupList(RowGroupList.Count - 1)
+                Return NewGroup(RowGroupList, first, count)
             End Get
         End Property
 
         Public ReadOnly Property ColGroups(ByVal first As Integer, ByVal count As Integer) As TableGroup
             Get
-                ColGroupList.Add(New TableGroup(first, count))
-                Return ColGroupList(ColGroupList.Count - 1)
+                Return NewGroup(ColGroupList, first, count)
             End Get
         End Property
+
+        Private Shared Function NewGroup(ByVal groups As List(Of TableGroup), ByVal first As Integer, ByVal count As Integer) As TableGroup
+            groups.Add(New TableGroup(first, count))
+            Return groups(groups.Count - 1)
+        End Function
 
         Friend Function ColWidth(ByVal col As Integer) As Double
             Dim fixedSum As Double = 0, open As Integer = 0

@@ -22,11 +22,24 @@ Public Class JobTests
         f.fg2(1, 2) = 100000
     End Sub
 
-    Private Shared Function TrialMeldungBestaetigen(ByVal meldung As List(Of String)) As Action(Of Form)
-        Return Sub(m)
-                   meldung.Add(Meldungstext(m))
-                   Klicken(m, "OK")
-               End Sub
+    ''' <summary>
+    ''' Runs the example through Berechnen, clicks the export button in Ergebnisse and returns what
+    ''' the desktop's opener was handed; the exported file is deleted first.
+    ''' </summary>
+    Private Shared Function Exportieren(ByVal datei As String, ByVal knopf As Func(Of Ergebnisse, ToolStripButton)) As String
+        Dim log As String = OeffnerAufzeichnen()
+        File.Delete(datei)
+        Dim f As Form1 = Form1Zeigen()
+        Try
+            Beispiel(f)
+            BerechnenLassen(f, Sub(e)
+                                   knopf(e).PerformClick()
+                                   e.Close()
+                               End Sub)
+        Finally
+            f.Dispose()
+        End Try
+        Return Geoeffnet(log)
     End Function
 
     <Fact>
@@ -197,16 +210,12 @@ Public Class JobTests
 
             f.Kaufjahr.Text = "2014"
             Beispiel(f)
-            Dim meldung As New List(Of String)
             Dim angezeigt As String = ""
-            Using New Antworten(TrialMeldungBestaetigen(meldung),
-                                Sub(e)
-                                    angezeigt = DirectCast(e, Ergebnisse).UWertAnzeige.Text
-                                    e.Close()
-                                End Sub)
-                f.Berechnen.PerformClick()
-            End Using
-            Assert.Contains("In der Testversion werden einige Eingabefelder überschrieben", meldung(0))
+            Dim meldung As String = BerechnenLassen(f, Sub(e)
+                                                           angezeigt = e.UWertAnzeige.Text
+                                                           e.Close()
+                                                       End Sub)
+            Assert.Contains("In der Testversion werden einige Eingabefelder überschrieben", meldung)
             Assert.Equal(1, f.Combo1.SelectedIndex)
             Assert.Equal(20D, f.fg1(3, 1))
             Assert.Equal("145.680,66 €", f.UWert.Text)
@@ -223,21 +232,17 @@ Public Class JobTests
             Beispiel(f)
             Dim kompakt, alle, rechenweg As Object()
             Dim offen As Boolean = True
-            Using New Antworten(TrialMeldungBestaetigen(New List(Of String)),
-                                Sub(e)
-                                    Dim erg As Ergebnisse = DirectCast(e, Ergebnisse)
-                                    ' Compact: the second column sums the continuation phase,
-                                    ' 145.680,66 - 74.211,50 = 71.469,16.
-                                    kompakt = {erg.fg5(0, 2), erg.fg5(77, 2), erg.fg5.Rows(30).Height}
-                                    erg.combo2.SelectedIndex = 1
-                                    alle = {erg.fg5(0, 2), erg.fg5(78, 1), erg.fg5.Rows(30).Height}
-                                    erg.combo2.SelectedIndex = 2
-                                    rechenweg = {erg.fg5.Rows(30).Height, erg.fg5.Rows(40).Height, erg.UWertAnzeige.Text}
-                                    erg.Button1.PerformClick()
-                                    offen = erg.Visible
-                                End Sub)
-                f.Berechnen.PerformClick()
-            End Using
+            BerechnenLassen(f, Sub(erg)
+                                   ' Compact: the second column sums the continuation phase,
+                                   ' 145.680,66 - 74.211,50 = 71.469,16.
+                                   kompakt = {erg.fg5(0, 2), erg.fg5(77, 2), erg.fg5.Rows(30).Height}
+                                   erg.combo2.SelectedIndex = 1
+                                   alle = {erg.fg5(0, 2), erg.fg5(78, 1), erg.fg5.Rows(30).Height}
+                                   erg.combo2.SelectedIndex = 2
+                                   rechenweg = {erg.fg5.Rows(30).Height, erg.fg5.Rows(40).Height, erg.UWertAnzeige.Text}
+                                   erg.Button1.PerformClick()
+                                   offen = erg.Visible
+                               End Sub)
             Assert.Equal(New Object() {"2015 ff.", 71469.16D, 0}, New Object() {kompakt(0), Math.Round(CDec(kompakt(1)), 2), kompakt(2)})
             Assert.Equal(New Object() {"2015", 74211.5D, 0}, New Object() {CStr(alle(0)), Math.Round(CDec(alle(1)), 2), alle(2)})
             Assert.Equal(New Object() {18, 0, "145.680,66 €"}, rechenweg)
@@ -254,25 +259,21 @@ Public Class JobTests
             Beispiel(f)
             Dim seiten As Integer = 0
             Dim titel As String = ""
-            Using New Antworten(TrialMeldungBestaetigen(New List(Of String)),
-                                Sub(e)
-                                    Dim erg As Ergebnisse = DirectCast(e, Ergebnisse)
-                                    e.BeginInvoke(New MethodInvoker(Sub()
-                                                                        erg.p.PerformClick()
-                                                                        erg.Button1.PerformClick()
-                                                                    End Sub))
-                                End Sub,
-                                Sub(vorschau)
-                                    titel = vorschau.Text
-                                    Dim dokument As Printing.PrintDocument = DirectCast(vorschau, PrintPreviewDialog).Document
-                                    Dim vorschauSeiten As New Printing.PreviewPrintController
-                                    dokument.PrintController = vorschauSeiten
-                                    dokument.Print()
-                                    seiten = vorschauSeiten.GetPreviewPageInfo().Length
-                                    vorschau.Close()
-                                End Sub)
-                f.Berechnen.PerformClick()
-            End Using
+            BerechnenLassen(f, Sub(erg)
+                                   erg.BeginInvoke(New MethodInvoker(Sub()
+                                                                       erg.p.PerformClick()
+                                                                       erg.Button1.PerformClick()
+                                                                   End Sub))
+                               End Sub,
+                               Sub(vorschau)
+                                   titel = vorschau.Text
+                                   Dim dokument As Printing.PrintDocument = DirectCast(vorschau, PrintPreviewDialog).Document
+                                   Dim vorschauSeiten As New Printing.PreviewPrintController
+                                   dokument.PrintController = vorschauSeiten
+                                   dokument.Print()
+                                   seiten = vorschauSeiten.GetPreviewPageInfo().Length
+                                   vorschau.Close()
+                               End Sub)
             Assert.Equal("Ertragswertverfahren (Detailliert) - dalbera", titel)
             Assert.True(seiten >= 1)
         Finally
@@ -282,56 +283,26 @@ Public Class JobTests
 
     <Fact>
     Sub ExcelExport_schreibt_die_Tabelle_mit_fester_Kopfzeile_und_oeffnet_sie()
-        Dim log As String = OeffnerAufzeichnen()
-        Dim datei As String = Excel_Speicherort & ".xls"
-        File.Delete(datei.Replace("\", "/"))
-        Dim f As Form1 = Form1Zeigen()
-        Try
-            Beispiel(f)
-            Using New Antworten(TrialMeldungBestaetigen(New List(Of String)),
-                                Sub(e)
-                                    DirectCast(e, Ergebnisse).ToolStripExcel.PerformClick()
-                                    e.Close()
-                                End Sub)
-                f.Berechnen.PerformClick()
-            End Using
-            Using stream As New FileStream(datei.Replace("\", "/"), FileMode.Open, FileAccess.Read)
-                Dim blatt As NPOI.SS.UserModel.ISheet = New HSSFWorkbook(stream).GetSheetAt(0)
-                Assert.Equal(1, blatt.PaneInformation.HorizontalSplitPosition)
-                Assert.True(blatt.PrintSetup.Landscape)
-                Assert.Equal("Summe Barwerte", blatt.GetRow(78).GetCell(0).StringCellValue)
-                Assert.Equal(145680.66, blatt.GetRow(78).GetCell(2).NumericCellValue, 2)
-                Assert.StartsWith(Fußtext, blatt.Footer.Center)
-            End Using
-            Assert.Equal(datei.Replace("\", "/"), Geoeffnet(log))
-        Finally
-            f.Dispose()
-        End Try
+        Dim datei As String = (Excel_Speicherort & ".xls").Replace("\", "/")
+        Assert.Equal(datei, Exportieren(datei, Function(e) e.ToolStripExcel))
+        Using stream As New FileStream(datei, FileMode.Open, FileAccess.Read)
+            Dim blatt As NPOI.SS.UserModel.ISheet = New HSSFWorkbook(stream).GetSheetAt(0)
+            Assert.Equal(1, blatt.PaneInformation.HorizontalSplitPosition)
+            Assert.True(blatt.PrintSetup.Landscape)
+            Assert.Equal("Summe Barwerte", blatt.GetRow(78).GetCell(0).StringCellValue)
+            Assert.Equal(145680.66, blatt.GetRow(78).GetCell(2).NumericCellValue, 2)
+            Assert.StartsWith(Fußtext, blatt.Footer.Center)
+        End Using
     End Sub
 
     <Fact>
     Sub PdfExport_schreibt_die_Tabelle_als_PDF_und_oeffnet_es()
-        Dim log As String = OeffnerAufzeichnen()
-        Dim datei As String = Pdf_Speicherort & ".pdf"
-        File.Delete(datei.Replace("\", "/"))
-        Dim f As Form1 = Form1Zeigen()
-        Try
-            Beispiel(f)
-            Using New Antworten(TrialMeldungBestaetigen(New List(Of String)),
-                                Sub(e)
-                                    DirectCast(e, Ergebnisse).Export.PerformClick()
-                                    e.Close()
-                                End Sub)
-                f.Berechnen.PerformClick()
-            End Using
-            Dim pdf As String = File.ReadAllText(datei.Replace("\", "/"), Text.Encoding.ASCII)
-            Assert.StartsWith("%PDF", pdf)
-            Assert.Single(Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b"))
-            Assert.Contains("/Subtype/Image", pdf)
-            Assert.Equal(datei.Replace("\", "/"), Geoeffnet(log))
-        Finally
-            f.Dispose()
-        End Try
+        Dim datei As String = (Pdf_Speicherort & ".pdf").Replace("\", "/")
+        Assert.Equal(datei, Exportieren(datei, Function(e) e.Export))
+        Dim pdf As String = File.ReadAllText(datei, Text.Encoding.ASCII)
+        Assert.StartsWith("%PDF", pdf)
+        Assert.Single(Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b"))
+        Assert.Contains("/Subtype/Image", pdf)
     End Sub
 
     <Fact>

@@ -82,6 +82,25 @@ Module Oberflaeche
     End Sub
 
     ''' <summary>
+    ''' Berechnen as a user runs it in trial mode: confirms the trial message, hands the Ergebnisse
+    ''' window to the step and further windows to the further steps; returns the trial message.
+    ''' </summary>
+    Function BerechnenLassen(ByVal f As ErtragswertverfahrenDetail.Form1, ByVal ergebnisse As Action(Of ErtragswertverfahrenDetail.Ergebnisse), ByVal ParamArray weitere() As Action(Of Form)) As String
+        Dim meldung As String = ""
+        Dim schritte As New List(Of Action(Of Form)) From {
+            Sub(m)
+                meldung = Meldungstext(m)
+                Klicken(m, "OK")
+            End Sub,
+            Sub(e) ergebnisse(DirectCast(e, ErtragswertverfahrenDetail.Ergebnisse))}
+        schritte.AddRange(weitere)
+        Using New Antworten(schritte.ToArray())
+            f.Berechnen.PerformClick()
+        End Using
+        Return meldung
+    End Function
+
+    ''' <summary>
     ''' Stand-ins for the desktop's opener (xdg-open) and the help viewer, first on the PATH: both
     ''' write what they are handed into the log file that is returned.
     ''' </summary>

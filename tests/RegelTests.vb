@@ -125,9 +125,7 @@ Public Class RegelTests
             f.fg1(2, 3) = 150
             f.fg2(1, 1) = 1000
             f.fg2(1, 2) = 1000
-            Using New Antworten(Sub(m) Klicken(m, "OK"), Sub(e) e.Close())
-                f.Berechnen.PerformClick()
-            End Using
+            BerechnenLassen(f, Sub(e) e.Close())
             Assert.Equal(Color.White, f.fg1.Styles.Focus.BackColor)
         Finally
             f.Dispose()
@@ -149,18 +147,14 @@ Public Class RegelTests
             f.Jahre.Text = "2"
             f.fg2(5, 1) = 50000
             f.fg2(1, 2) = 100000
-            Using New Antworten(Sub(m) Klicken(m, "OK"), Sub(e) e.Close())
-                f.Berechnen.PerformClick()
-            End Using
+            BerechnenLassen(f, Sub(e) e.Close())
             Assert.Equal(50000D, f.fg4(65, 1))
             Assert.Equal(50000D, f.fg4(55, 2))
             Assert.Equal(0D, f.fg4(65, 2))
             Assert.Equal(8215D, Math.Round(CDec(f.fg4(59, 2)), 2))
 
             f.combo5.SelectedIndex = 1
-            Using New Antworten(Sub(m) Klicken(m, "OK"), Sub(e) e.Close())
-                f.Berechnen.PerformClick()
-            End Using
+            BerechnenLassen(f, Sub(e) e.Close())
             Assert.Equal(-10000D, f.fg4(59, 1))
             Assert.Equal(0D, f.fg4(65, 1))
         Finally
