@@ -1,7 +1,6 @@
 ' Stand-in for the ComponentOne PDF writer C1.C1Pdf.C1PdfDocument, which is not to be had.
 ' It writes a real PDF through PDFsharp, with only the members FlexPdfCreator calls; the fonts come
 ' from Debian's fonts-dejavu-core, served for every family asked for.
-Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Imports System.IO
 Imports PdfSharp.Drawing
