@@ -618,19 +618,20 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         Private Sub ScrollIntoView()
-            If _row >= Rows.Fixed AndAlso _row < Rows.Count Then
-                If _row - Rows.Fixed < _topRow Then _topRow = _row - Rows.Fixed
-                While Not OnScreenFully(True, _row) AndAlso _topRow < _row - Rows.Fixed
-                    _topRow += 1
-                End While
-            End If
-            If _col >= Cols.Fixed AndAlso _col < Cols.Count Then
-                If _col - Cols.Fixed < _leftCol Then _leftCol = _col - Cols.Fixed
-                While Not OnScreenFully(False, _col) AndAlso _leftCol < _col - Cols.Fixed
-                    _leftCol += 1
-                End While
-            End If
+            ScrollTo(True, _row, _topRow)
+            ScrollTo(False, _col, _leftCol)
             LayoutChanged()
+        End Sub
+
+        ' Moves the scroll position (counted in scrollable rows or columns) until the index is
+        ' fully on screen.
+        Private Sub ScrollTo(ByVal rows As Boolean, ByVal index As Integer, ByRef offset As Integer)
+            Dim fixedCount As Integer = If(rows, Me.Rows.Fixed, Cols.Fixed)
+            If index < fixedCount OrElse index >= If(rows, Me.Rows.Count, Cols.Count) Then Return
+            If index - fixedCount < offset Then offset = index - fixedCount
+            While Not OnScreenFully(rows, index) AndAlso offset < index - fixedCount
+                offset += 1
+            End While
         End Sub
 
         Private Function OnScreenFully(ByVal rows As Boolean, ByVal index As Integer) As Boolean
