@@ -416,7 +416,8 @@ Namespace C1.Win.C1FlexGrid
         End Property
 
         ''' <summary>A set value is converted to the DataType of the cell's style in the current
-        ''' culture; Nothing or "" empties the cell.</summary>
+        ''' culture; a value that does not convert leaves the cell as it was. Nothing or ""
+        ''' empties the cell.</summary>
         Default Public Property Item(ByVal row As Integer, ByVal col As Integer) As Object
             Get
                 Return Rows(row).Data(col)
@@ -426,7 +427,11 @@ Namespace C1.Win.C1FlexGrid
                 If value Is Nothing OrElse value Is DBNull.Value OrElse (TypeOf value Is String AndAlso CStr(value) = "") Then
                     value = Nothing
                 ElseIf style IsNot Nothing AndAlso style.DataType IsNot Nothing Then
-                    value = Convert.ChangeType(value, style.DataType, CultureInfo.CurrentCulture)
+                    Try
+                        value = Convert.ChangeType(value, style.DataType, CultureInfo.CurrentCulture)
+                    Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                        Return
+                    End Try
                 End If
                 Rows(row).Data(col) = value
                 Invalidate()
@@ -476,10 +481,7 @@ Namespace C1.Win.C1FlexGrid
             If _editText Is Nothing Then Return
             Dim text As String = _editText
             _editText = Nothing
-            Try
-                Me(_row, _col) = text
-            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
-            End Try
+            Me(_row, _col) = text
             Invalidate()
         End Sub
 

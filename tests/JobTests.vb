@@ -247,6 +247,25 @@ Public Class JobTests
             Assert.Equal(New Object() {"2015", 74211.5D, 0}, New Object() {CStr(alle(0)), Math.Round(CDec(alle(1)), 2), alle(2)})
             Assert.Equal(New Object() {18, 0, "145.680,66 €"}, rechenweg)
             Assert.False(offen)
+
+            ' Unlimited life with the continuation column left at 0: its factor is 0 / 0, which the
+            ' cell does not take; the compact view still hides rows 17 to 26 and the columns after
+            ' Jahre + 1 = 2.
+            f.combo3.SelectedIndex = 0
+            f.fg2(1, 2) = 0
+            Dim groessen As New List(Of Integer)
+            BerechnenLassen(f, Sub(erg)
+                                   For i As Integer = 17 To 26
+                                       groessen.Add(erg.fg5.Rows(i).Height)
+                                   Next
+                                   For j As Integer = 3 To erg.fg5.Cols.Count - 1
+                                       groessen.Add(erg.fg5.Cols(j).Width)
+                                   Next
+                                   groessen.Add(erg.fg5.Cols(2).Width)
+                                   erg.Close()
+                               End Sub)
+            Assert.Equal(110, groessen.Last())
+            Assert.All(groessen.Take(groessen.Count - 1), Sub(g) Assert.Equal(0, g))
         Finally
             f.Dispose()
         End Try
