@@ -145,6 +145,7 @@ Namespace C1.Win.C1FlexGrid
         Private ReadOnly _index As Integer
         Private _width As Integer = 75
         Public Property UserData As Object
+        Friend Style As CellStyle
 
         Friend Sub New(ByVal grid As C1FlexGrid, ByVal index As Integer)
             _grid = grid
@@ -391,7 +392,8 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         ''' <summary>Its first two comma-separated numbers are the column count and the fixed-column
-        ''' count.</summary>
+        ''' count; after "Columns:" each tab-separated N{Style:"...";} gives column N the DataType
+        ''' and Format named in its style.</summary>
         Public Property ColumnInfo As String
             Get
                 Return Cols.Count & "," & Cols.Fixed
@@ -400,6 +402,20 @@ Namespace C1.Win.C1FlexGrid
                 Dim parts As String() = value.Split(","c)
                 Cols.Count = CInt(parts(0))
                 Cols.Fixed = CInt(parts(1))
+                Dim start As Integer = value.IndexOf("Columns:")
+                If start < 0 Then Return
+                For Each entry As String In value.Substring(start + "Columns:".Length).Split(ControlChars.Tab)
+                    Dim brace As Integer = entry.IndexOf("{"c)
+                    Dim styleStart As Integer = entry.IndexOf("Style:""")
+                    If brace < 0 OrElse styleStart < 0 Then Continue For
+                    Dim style As New CellStyle
+                    For Each pair As String In entry.Substring(styleStart + "Style:""".Length).Split(""""c)(0).Split(";"c)
+                        Dim keyValue As String() = pair.Split(":"c)
+                        If keyValue(0) = "DataType" Then style.DataType = Type.GetType(keyValue(1))
+                        If keyValue(0) = "Format" Then style.Format = keyValue(1)
+                    Next
+                    Cols(CInt(entry.Substring(0, brace))).Style = style
+                Next
             End Set
         End Property
 
@@ -438,7 +454,10 @@ Namespace C1.Win.C1FlexGrid
             End Set
         End Property
 
+        ''' <summary>The cell's own style; a cell of a scrollable row without one takes its
+        ''' column's.</summary>
         Friend Function StyleAt(ByVal row As Integer, ByVal col As Integer) As CellStyle
+            If Rows(row).Styles(col) Is Nothing AndAlso row >= Rows.Fixed Then Return Cols(col).Style
             Return Rows(row).Styles(col)
         End Function
 

@@ -172,6 +172,17 @@ Public Class JobTests
             Tippen(f.fg1, "5")
             Taste(f.fg1, Keys.Enter)
             Assert.Null(f.fg1(1, 1))
+
+            ' Three plan years: the third year's column stores and shows currency as the first.
+            f.combo2.SelectedIndex = 2
+            f.fg2.Select(1, 3, 1, 3)
+            Tippen(f.fg2, "700000")
+            Taste(f.fg2, Keys.Enter)
+            Assert.Equal(700000D, f.fg2(1, 3))
+            Dim datei As String = Path.GetTempFileName()
+            f.fg2.SaveGrid(datei, FileFormatEnum.TextComma, FileFlags.AsDisplayed)
+            Assert.Contains(",""700.000,00 €"",", File.ReadAllLines(datei)(1))
+            File.Delete(datei)
         Finally
             f.Dispose()
         End Try
