@@ -376,13 +376,8 @@ Public Class JobTests
             f.fg3(4, 6) = -1234.5
             f.fg1(5, 3) = 12.125
             f.fg2(12, 4) = 9876.25
-            Dim erwartet As New List(Of String)
-            For Each c As Control In New Control() {f.Kaufjahr, f.Combo1, f.combo2, f.combo3, f.Jahre, f.combo4, f.combo5, f.combo6}
-                erwartet.Add(c.Text)
-            Next
-            For Each b As C1.Win.C1Input.C1TextBox In boxen
-                erwartet.Add(b.Text)
-            Next
+            Dim felder As Control() = New Control() {f.Kaufjahr, f.Combo1, f.combo2, f.combo3, f.Jahre, f.combo4, f.combo5, f.combo6}.Concat(boxen).ToArray()
+            Dim erwartet As List(Of String) = felder.Select(Function(c) c.Text).ToList()
             Dateiname = pfad
             f.ToolStripButtonSpeichern.PerformClick()
             f.ToolStripButtonNeu.PerformClick()
@@ -391,14 +386,7 @@ Public Class JobTests
             Using New Antworten(Sub(dialog) DateiWaehlen(dialog, pfad))
                 f.ÖffnenToolStripMenuItem.PerformClick()
             End Using
-            Dim geladen As New List(Of String)
-            For Each c As Control In New Control() {f.Kaufjahr, f.Combo1, f.combo2, f.combo3, f.Jahre, f.combo4, f.combo5, f.combo6}
-                geladen.Add(c.Text)
-            Next
-            For Each b As C1.Win.C1Input.C1TextBox In boxen
-                geladen.Add(b.Text)
-            Next
-            Assert.Equal(erwartet, geladen)
+            Assert.Equal(erwartet, felder.Select(Function(c) c.Text).ToList())
             Assert.Equal(-1234.5D, f.fg3(4, 6))
             Assert.Equal(12.125D, f.fg1(5, 3))
             Assert.Equal(9876.25D, CDec(f.fg2(12, 4)))
