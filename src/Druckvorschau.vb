@@ -72,8 +72,8 @@ Public Class Druckvorschau
         ' Tabelle füllen
         For i = 0 To fg.Rows.Count - 1
             ' Rows with zero height are skipped but keep their index, so they remain as empty
-            ' table rows.
-            If fg.Rows(i).Height > 0 Then
+            ' table rows. A row of default height reports -1.
+            If fg.Rows(i).Height <> 0 Then
                 For j = 0 To fg.Cols.Count - 1
                     ' The header row and the first column are copied as text. Other cells get
                     ' group separators and two decimals in the current culture.

@@ -111,7 +111,11 @@ Public Class Ergebnisse
     Private Sub ToolStripExcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripExcel.Click
         Try
             ExcelExport1.Excel_Export(fg5, Excel_Speicherort, True)
-        Catch
+        Catch ex As Exception
+            ' Excel_Export sets the fixed row and column back only after a save.
+            fg5.Rows.Fixed = 1
+            fg5.Cols.Fixed = 1
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 
@@ -148,7 +152,9 @@ Public Class Ergebnisse
             Me.Cursor = Cursors.Default
 
 
-        Catch
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox("Fehler: " & ex.Message)
         End Try
     End Sub
 

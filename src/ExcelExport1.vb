@@ -15,11 +15,12 @@ Module ExcelExport1
         ' .xls holds at most 256 columns; the grid itself loses the rest.
         If fg.Cols.Count > 256 Then fg.Cols.Count = 256
 
-' Failed saves retry under Excel_Speicherort with suffix _1, _2 and so on until one succeeds.
+' A save that fails on a file already there (open elsewhere) retries under Excel_Speicherort with
+' suffix _1, _2 and so on; any other failure goes to the caller.
 tag:    Try
             fehler = False
             fg.SaveExcel(Speicherort + ".xls", CType(16, C1.Win.C1FlexGrid.FileFlags))
-        Catch ex As Exception
+        Catch ex As Exception When IO.File.Exists(Speicherort + ".xls")
             fehler = True
             ZaehlerExcelSpeicherfehler += 1
             Speicherort = Excel_Speicherort + "_" + CStr(ZaehlerExcelSpeicherfehler)

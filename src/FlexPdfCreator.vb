@@ -36,7 +36,7 @@ Public Class FlexPdfCreator
                 crange = i
                 ' Every image starts at row 1, so row 0 is left out.
                 _images.Add(flex.CreateImage(1, cfrom, flex.Rows.Count - 1, crange))
-                cfrom += Spalten
+                cfrom = crange + 1
                 w = 0
             End If
         Next i
@@ -69,19 +69,20 @@ Public Class FlexPdfCreator
             Next i
 Hier:
 
-            ' Repeats until both saving and opening succeed. Each failure appends "_n" to
-            ' Pdf_Speicherort, so names grow as base_1, base_1_2, and the module value keeps the
-            ' longer name. A failure to open the file also counts.
+            ' Repeats while saving fails on a file already there (open elsewhere). Each such
+            ' failure appends "_n" to Pdf_Speicherort, so names grow as base_1, base_1_2, and the
+            ' module value keeps the longer name. Any other failure, and one to open the file,
+            ' goes to the message below.
             Try
                 nochmal = False
                 pdf.Save(Pdf_Speicherort & ".pdf")
-                MitStandardprogrammÖffnen(Pdf_Speicherort & ".pdf")
-            Catch
+            Catch When IO.File.Exists(Pdf_Speicherort & ".pdf")
                 nochmal = True
                 nummer = nummer + 1
                 Pdf_Speicherort = Pdf_Speicherort & "_" & nummer
             End Try
             If nochmal = True Then GoTo Hier
+            MitStandardprogrammÖffnen(Pdf_Speicherort & ".pdf")
 
         Catch ex As Exception
             MsgBox("Fehler: " & ex.Message)
@@ -172,5 +173,7 @@ Hier:
         End If
         ' render the image using the pdf document
         pdf.DrawImage(img, retRect)
+        schrift.Dispose()
+        Schrift2.Dispose()
     End Sub
 End Class

@@ -332,9 +332,8 @@ Partial Public Class Form1
                         End
                     Case MsgBoxResult.Yes
                         speichern()
-                        ' abbruch is set only by speichernunter, to True when its dialog is
-                        ' cancelled, which keeps the form open. When a known file name is saved,
-                        ' speichern leaves abbruch as it was.
+                        ' abbruch is True when the Save As dialog was cancelled or writing the
+                        ' file failed, which keeps the form open, and False after a save.
                         If abbruch = True Then
                             e.Cancel = True
                         End If
@@ -395,21 +394,28 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub TextBox_Diskontzins(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZiR4.LostFocus, _
    ZiR3.LostFocus, ZiR2.LostFocus, ZiR1.LostFocus, Zi3.LostFocus, Zi2.LostFocus, Zi1.LostFocus
-        tb = DirectCast(sender, TextBox)
-        If tb.Text <> "" Then
-            ' Exactly 100 is accepted, while 120 becomes 0 and focus returns to the box. GotFocus
-            ' then stores "0" in wertalt, so leaving the box at 0 counts as unchanged.
-            If CDbl(tb.Text) > 100 Then
-                tb.Text = 0
-                tb.Focus()
+        Try
+            tb = DirectCast(sender, TextBox)
+            If tb.Text <> "" Then
+                ' Exactly 100 is accepted, while 120 becomes 0 and focus returns to the box.
+                ' GotFocus then stores "0" in wertalt, so leaving the box at 0 counts as unchanged.
+                If CDbl(tb.Text) > 100 Then
+                    tb.Text = 0
+                    tb.Focus()
+                End If
             End If
-        End If
 
 
-        ' Runs on every exit from a rate box, even when nothing changed or the value was just
-        ' reset to 0.
-        Diskontzinsberechnen()
+            ' Runs on every exit from a rate box, even when nothing changed or the value was just
+            ' reset to 0.
+            Diskontzinsberechnen()
 
+        Catch
+
+            TTs.Text = fehlertext
+            Beep()
+
+        End Try
     End Sub
 
 
@@ -482,7 +488,7 @@ Partial Public Class Form1
                 Me.Text = "Ertragswertverfahren (detailliert)" + Programmname + "     " + Dateiname
                 TTs.Text = Dateiname
                 ' Cleared only after SaveGrid returned. On an exception the Catch leaves
-                ' datenänderung and abbruch as they were.
+                ' datenänderung as it was and sets abbruch.
                 datenänderung = False
                 abbruch = False
 
@@ -495,6 +501,7 @@ Partial Public Class Form1
 
         Catch
 
+            abbruch = True
             TTs.Text = fehlertext
             Beep()
 
@@ -514,6 +521,7 @@ Partial Public Class Form1
                 SaveFileDialog1.FileName = Dateiname
                 EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextComma, FileFlags.AsDisplayed)
                 datenänderung = False
+                abbruch = False
             Else
                 ' An empty name makes the dialog open without a preset file.
                 SaveFileDialog1.FileName = ""
@@ -521,6 +529,7 @@ Partial Public Class Form1
             End If
         Catch
 
+            abbruch = True
             TTs.Text = fehlertext
             Beep()
 

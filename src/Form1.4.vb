@@ -264,6 +264,7 @@ Partial Public Class Form1
             ' ShowDialog is modal, so the cursor is only reset after the results window closes.
             wahl.Erganzeigen(fg4, Planjahre, Combo1.SelectedIndex)
             wahl.ShowDialog()
+            wahl.Dispose()
             Me.Cursor = Cursors.Default
         Catch
             TTs.Text = fehlertext
@@ -374,6 +375,8 @@ Partial Public Class Form1
             fg3.Styles.Focus.BackColor = Color.White
 
         Catch
+            ' A check that fails counts as a mistake, so Berechnen does not go on.
+            mistake = True
             TTs.Text = fehlertext
             Beep()
         End Try

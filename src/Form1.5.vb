@@ -76,8 +76,11 @@ Partial Public Class Form1
                 fg1.Cols(i).Caption = Val(Kaufjahr.Text) + i - 1
                 If i = combo2.SelectedIndex + 2 Then fg1.Cols(i).Caption = Str(Val(Kaufjahr.Text) + i - 1) & " ff."
                 fg2.Cols(i).Caption = fg1.Cols(i).Caption
+                fg3.Cols(i).Caption = fg1.Cols(i).Caption
             Next i
         Catch
+            TTs.Text = fehlertext
+            Beep()
         End Try
     End Sub
     Private Sub fg1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fg1.KeyDown
@@ -133,6 +136,7 @@ Partial Public Class Form1
                     End If
                 Else
                     e.Handled = True
+                    Exit Sub
                 End If
             Else
                 e.Handled = True
@@ -200,6 +204,7 @@ Partial Public Class Form1
                     End If
                 Else
                     e.Handled = True
+                    Exit Sub
                 End If
             ElseIf e.Row = 2 And e.Col <= maxspalte Then
                 If e.KeyChar = ","c Or e.KeyChar = "0"c Or e.KeyChar = "1"c Or e.KeyChar = "2"c Or e.KeyChar = "3"c Or e.KeyChar = "4"c Or e.KeyChar = "5"c Or e.KeyChar = "6"c Or e.KeyChar = "7"c Or e.KeyChar = "8"c Or e.KeyChar = "9"c Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8) Or e.KeyChar = "-" Then
@@ -224,6 +229,7 @@ Partial Public Class Form1
                     End If
                 Else
                     e.Handled = True
+                    Exit Sub
                 End If
             Else
                 e.Handled = True
@@ -389,8 +395,9 @@ Partial Public Class Form1
                     End If
                 Else
                     e.Handled = True
+                    Exit Sub
                 End If
-            ElseIf e.Row = 4 Then
+            ElseIf e.Row = 4 And e.Col <= maxspalte Then
                 If e.KeyChar = ","c Or e.KeyChar = "0"c Or e.KeyChar = "1"c Or e.KeyChar = "2"c Or e.KeyChar = "3"c Or e.KeyChar = "4"c Or e.KeyChar = "5"c Or e.KeyChar = "6"c Or e.KeyChar = "7"c Or e.KeyChar = "8"c Or e.KeyChar = "9"c Or e.KeyChar = Chr(127) Or e.KeyChar = Chr(8) Or e.KeyChar = "-" Then
                     If e.KeyChar = "-" Then
                         If Len(inhalt) <> 0 Then
@@ -411,6 +418,7 @@ Partial Public Class Form1
                     End If
                 Else
                     e.Handled = True
+                    Exit Sub
                 End If
             Else
                 e.Handled = True

@@ -270,6 +270,8 @@ Partial Public Class Form1
                 fg4(15, z) = fg4(12, z) + fg4(13, z) - fg4(14, z)
             Next
         Catch
+            TTs.Text = Module1.fehlertext
+            Beep()
         End Try
     End Sub
 

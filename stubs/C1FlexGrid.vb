@@ -128,15 +128,22 @@ Namespace C1.Win.C1FlexGrid
             ReDim Styles(cols - 1)
         End Sub
 
-        ''' <summary>The row's height in pixels; 0 hides the row.</summary>
+        ''' <summary>The row's height in pixels as set: -1 for the default height, 0 hides the row.</summary>
         Public Property Height As Integer
             Get
-                Return If(_height < 0, _grid.Rows.DefaultSize, _height)
+                Return _height
             End Get
             Set(ByVal value As Integer)
                 _height = value
                 _grid.LayoutChanged()
             End Set
+        End Property
+
+        ''' <summary>The height the row is drawn with: the default size where Height is -1.</summary>
+        Friend ReadOnly Property HeightDisplay As Integer
+            Get
+                Return If(_height < 0, _grid.Rows.DefaultSize, _height)
+            End Get
         End Property
     End Class
 
@@ -304,7 +311,7 @@ Namespace C1.Win.C1FlexGrid
             Dim result As New List(Of Integer())
             Dim start As Integer = first, used As Integer = 0
             For i As Integer = first To count - 1
-                Dim size As Integer = If(rows, _grid.Rows(i).Height, _grid.Cols(i).Width)
+                Dim size As Integer = If(rows, _grid.Rows(i).HeightDisplay, _grid.Cols(i).Width)
                 If used > 0 AndAlso used + size > room Then
                     result.Add(New Integer() {start, i - 1})
                     start = i
@@ -590,7 +597,7 @@ Namespace C1.Win.C1FlexGrid
             If delta = 0 Then Return from
             Dim i As Integer = from + delta
             While i >= first AndAlso i < count
-                If If(rows, Me.Rows(i).Height, Cols(i).Width) > 0 Then Return i
+                If If(rows, Me.Rows(i).HeightDisplay, Cols(i).Width) > 0 Then Return i
                 i += delta
             End While
             Return from
@@ -600,7 +607,7 @@ Namespace C1.Win.C1FlexGrid
         Friend Function Shown(ByVal first As Integer, ByVal last As Integer, ByVal rows As Boolean) As List(Of Integer)
             Dim result As New List(Of Integer)
             For i As Integer = first To last
-                If If(rows, Me.Rows(i).Height, Cols(i).Width) > 0 Then result.Add(i)
+                If If(rows, Me.Rows(i).HeightDisplay, Cols(i).Width) > 0 Then result.Add(i)
             Next
             Return result
         End Function
@@ -608,7 +615,7 @@ Namespace C1.Win.C1FlexGrid
         Friend Function FixedSize(ByVal rows As Boolean) As Integer
             Dim size As Integer = 0
             For Each i As Integer In Shown(0, Math.Min(If(rows, Me.Rows.Fixed, Cols.Fixed), If(rows, Me.Rows.Count, Cols.Count)) - 1, rows)
-                size += If(rows, Me.Rows(i).Height, Cols(i).Width)
+                size += If(rows, Me.Rows(i).HeightDisplay, Cols(i).Width)
             Next
             Return size
         End Function
@@ -623,7 +630,7 @@ Namespace C1.Win.C1FlexGrid
             Dim used As Integer = FixedSize(rows)
             For i As Integer = fixedCount + If(rows, _topRow, _leftCol) To count - 1
                 If used >= room Then Exit For
-                Dim size As Integer = If(rows, Me.Rows(i).Height, Cols(i).Width)
+                Dim size As Integer = If(rows, Me.Rows(i).HeightDisplay, Cols(i).Width)
                 If size > 0 Then
                     result.Add(i)
                     used += size
@@ -658,7 +665,7 @@ Namespace C1.Win.C1FlexGrid
         Private Function OnScreenFully(ByVal rows As Boolean, ByVal index As Integer) As Boolean
             Dim used As Integer = 0
             For Each i As Integer In OnScreen(rows)
-                used += If(rows, Me.Rows(i).Height, Cols(i).Width)
+                used += If(rows, Me.Rows(i).HeightDisplay, Cols(i).Width)
                 If i = index Then Return used <= ClientRoom(rows)
             Next
             Return False
@@ -683,7 +690,7 @@ Namespace C1.Win.C1FlexGrid
         Private Function TotalSize(ByVal rows As Boolean) As Integer
             Dim size As Integer = 0
             For i As Integer = 0 To If(rows, Me.Rows.Count, Cols.Count) - 1
-                size += If(rows, Me.Rows(i).Height, Cols(i).Width)
+                size += If(rows, Me.Rows(i).HeightDisplay, Cols(i).Width)
             Next
             Return size
         End Function
@@ -709,7 +716,7 @@ Namespace C1.Win.C1FlexGrid
         Private Function Hit(ByVal indices As List(Of Integer), ByVal position As Integer, ByVal rows As Boolean) As Integer
             Dim edge As Integer = 0
             For Each i As Integer In indices
-                edge += If(rows, Me.Rows(i).Height, Cols(i).Width)
+                edge += If(rows, Me.Rows(i).HeightDisplay, Cols(i).Width)
                 If position < edge Then Return i
             Next
             Return -1
@@ -725,7 +732,7 @@ Namespace C1.Win.C1FlexGrid
         Friend Sub DrawCells(ByVal g As Graphics, ByVal rowList As List(Of Integer), ByVal colList As List(Of Integer), ByVal x As Integer, ByVal y As Integer, ByVal screen As Boolean)
             Dim top As Integer = y
             For Each r As Integer In rowList
-                Dim h As Integer = Rows(r).Height
+                Dim h As Integer = Rows(r).HeightDisplay
                 Dim left As Integer = x
                 For Each c As Integer In colList
                     Dim w As Integer = Cols(c).Width
@@ -766,7 +773,7 @@ Namespace C1.Win.C1FlexGrid
                 w += Cols(c).Width
             Next
             For Each r As Integer In rowList
-                h += Rows(r).Height
+                h += Rows(r).HeightDisplay
             Next
             Dim bmp As New Bitmap(w, h)
             Using g As Graphics = Graphics.FromImage(bmp)

@@ -201,6 +201,10 @@ Public Class JobTests
             Eingeben(f.Zi1, "120", f.Zi2)
             Assert.Equal("0", f.Zi1.Text)
             Assert.Equal("1,30", f.KapZinsP.Text)
+            ' Text that is no number is reported, and the program goes on.
+            Eingeben(f.Zi1, "abc", f.Zi2)
+            Assert.Equal(fehlertext, f.TTs.Text)
+            Assert.True(f.Visible)
         Finally
             f.Dispose()
         End Try
@@ -336,6 +340,39 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub Exporte_in_einen_fehlenden_Ordner_melden_den_Fehler()
+        Dim excelOrt As String = Excel_Speicherort
+        Dim pdfOrt As String = Pdf_Speicherort
+        Excel_Speicherort = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "Export")
+        Pdf_Speicherort = Excel_Speicherort
+        Dim meldungen As New List(Of String)
+        Dim fest As Integer
+        Dim bestaetigen As Action(Of Form) = Sub(m)
+                                                 meldungen.Add(Meldungstext(m))
+                                                 Klicken(m, "OK")
+                                             End Sub
+        Dim f As Form1 = Form1Zeigen()
+        Try
+            BerechnenLassen(f, Sub(erg)
+                                   erg.BeginInvoke(New MethodInvoker(Sub()
+                                                                       erg.ToolStripExcel.PerformClick()
+                                                                       fest = erg.fg5.Rows.Fixed + erg.fg5.Cols.Fixed
+                                                                       erg.Export.PerformClick()
+                                                                       erg.Close()
+                                                                   End Sub))
+                               End Sub, bestaetigen, bestaetigen)
+        Finally
+            f.Dispose()
+            Excel_Speicherort = excelOrt
+            Pdf_Speicherort = pdfOrt
+        End Try
+        Assert.Equal(2, meldungen.Count)
+        Assert.All(meldungen, Sub(m) Assert.StartsWith("Fehler: ", m))
+        ' The grid keeps its fixed row and column.
+        Assert.Equal(2, fest)
+    End Sub
+
+    <Fact>
     Sub Speichern_unter_und_Speichern_schreiben_die_DEV_Datei()
         Dim pfad As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".DEV")
         Dim f As Form1 = Form1Zeigen()
@@ -406,6 +443,15 @@ Public Class JobTests
                 f.BeendenToolStripMenuItem.PerformClick()
             End Using
             Assert.True(f.Visible)
+
+            ' Ja with a file that cannot be written: the error is shown and the window stays.
+            Dateiname = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "fehlt.DEV")
+            Using New Antworten(Sub(m) Klicken(m, "Yes"))
+                f.Close()
+                Warten(100)
+            End Using
+            Assert.True(f.Visible)
+            Assert.Equal(fehlertext, f.TTs.Text)
 
             Dateiname = pfad
             Using New Antworten(Sub(m) Klicken(m, "Yes"))
