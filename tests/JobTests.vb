@@ -378,7 +378,7 @@ Public Class JobTests
         Dim f As Form1 = Form1Zeigen()
         Try
             Using New Antworten(Sub(dialog) DateiWaehlen(dialog, pfad))
-                f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                f.SpeichernUnterToolStripMenuItem.PerformClick()
             End Using
             Assert.Equal("Ertragswertverfahren (detailliert) - syvibex-soft     " & pfad, f.Text)
             Assert.Equal("2014", File.ReadAllLines(pfad)(1).Split(","c)(2))
