@@ -12,7 +12,7 @@ Public Class Druckvorschau
     Public Sub anzeigen(ByVal fg As C1FlexGrid, ByVal Planungsjahre As Integer)
 
 
-        Form2.PreviewPane.ZoomFactor = 1
+        Vorschau.PreviewPane.ZoomFactor = 1
 
         ' This local doc hides the designer's doc field, so the preview shows this new document.
         Dim doc As New C1.C1Preview.C1PrintDocument()
@@ -92,7 +92,7 @@ Public Class Druckvorschau
 
 
         ' Each call replaces the shown document, so only the latest grid is previewed.
-        Form2.Document = doc
+        Vorschau.Document = doc
 
 
     End Sub

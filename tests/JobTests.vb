@@ -531,7 +531,7 @@ Public Class JobTests
             d.anzeigen(Tabelle(), 2)
             d.Show()
             Warten(300)
-            Dim dokument As C1.C1Preview.C1PrintDocument = d.Form2.Document
+            Dim dokument As C1.C1Preview.C1PrintDocument = d.Vorschau.Document
             Dim tafel As C1.C1Preview.RenderTable = DirectCast(dokument.Body.Children(0), C1.C1Preview.RenderTable)
             Assert.Equal("Umsatzerlöse", tafel.Cells(1, 0).Text)
             Assert.Equal("1.234,50", tafel.Cells(1, 1).Text)
