@@ -21,16 +21,16 @@ Partial Class Ergebnisse
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Ergebnisse))
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
-        Me.p = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripDrucken = New System.Windows.Forms.ToolStripButton
         Me.ToolStripExcel = New System.Windows.Forms.ToolStripButton
-        Me.Export = New System.Windows.Forms.ToolStripButton
-        Me.combo2 = New System.Windows.Forms.ComboBox
+        Me.ToolStripPdf = New System.Windows.Forms.ToolStripButton
+        Me.comboAnsicht = New System.Windows.Forms.ComboBox
         Me.C1PdfDocument1 = New C1.C1Pdf.C1PdfDocument
         Me.fg5 = New C1.Win.C1FlexGrid.C1FlexGrid
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
         Me.UWertAnzeige = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.ButtonSchließen = New System.Windows.Forms.Button
         Me.Book = New C1.C1Excel.C1XLBook
         Me.ToolStrip1.SuspendLayout()
         CType(Me.fg5, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -42,7 +42,7 @@ Partial Class Ergebnisse
         Me.ToolStrip1.BackgroundImage = CType(resources.GetObject("ToolStrip1.BackgroundImage"), System.Drawing.Image)
         Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.p, Me.ToolStripExcel, Me.Export})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripDrucken, Me.ToolStripExcel, Me.ToolStripPdf})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(963, 27)
@@ -50,17 +50,17 @@ Partial Class Ergebnisse
         Me.ToolStrip1.TabIndex = 28
         Me.ToolStrip1.Text = "ToolStrip1"
         '
-        'p
+        'ToolStripDrucken
         '
-        Me.p.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-        Me.p.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.p.Image = CType(resources.GetObject("p.Image"), System.Drawing.Image)
-        Me.p.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.p.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.p.Margin = New System.Windows.Forms.Padding(10, 1, 0, 2)
-        Me.p.Name = "p"
-        Me.p.Size = New System.Drawing.Size(70, 24)
-        Me.p.Text = "Drucken"
+        Me.ToolStripDrucken.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.ToolStripDrucken.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStripDrucken.Image = CType(resources.GetObject("ToolStripDrucken.Image"), System.Drawing.Image)
+        Me.ToolStripDrucken.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.ToolStripDrucken.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripDrucken.Margin = New System.Windows.Forms.Padding(10, 1, 0, 2)
+        Me.ToolStripDrucken.Name = "ToolStripDrucken"
+        Me.ToolStripDrucken.Size = New System.Drawing.Size(70, 24)
+        Me.ToolStripDrucken.Text = "Drucken"
         '
         'ToolStripExcel
         '
@@ -74,27 +74,27 @@ Partial Class Ergebnisse
         Me.ToolStripExcel.Size = New System.Drawing.Size(88, 24)
         Me.ToolStripExcel.Text = "Excel-Export"
         '
-        'Export
+        'ToolStripPdf
         '
-        Me.Export.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-        Me.Export.Image = CType(resources.GetObject("Export.Image"), System.Drawing.Image)
-        Me.Export.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.Export.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.Export.Margin = New System.Windows.Forms.Padding(10, 1, 0, 2)
-        Me.Export.Name = "Export"
-        Me.Export.Size = New System.Drawing.Size(83, 24)
-        Me.Export.Text = "Pdf-Export"
+        Me.ToolStripPdf.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.ToolStripPdf.Image = CType(resources.GetObject("ToolStripPdf.Image"), System.Drawing.Image)
+        Me.ToolStripPdf.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.ToolStripPdf.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripPdf.Margin = New System.Windows.Forms.Padding(10, 1, 0, 2)
+        Me.ToolStripPdf.Name = "ToolStripPdf"
+        Me.ToolStripPdf.Size = New System.Drawing.Size(83, 24)
+        Me.ToolStripPdf.Text = "Pdf-Export"
         '
-        'combo2
+        'comboAnsicht
         '
-        Me.combo2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.combo2.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.combo2.FormattingEnabled = True
-        Me.combo2.Items.AddRange(New Object() {"Ansicht 'Ergebnis-Kompakt'", "Ansicht 'Alle Jahre'", "Ansicht 'Rechenweg'"})
-        Me.combo2.Location = New System.Drawing.Point(7, 43)
-        Me.combo2.Name = "combo2"
-        Me.combo2.Size = New System.Drawing.Size(160, 21)
-        Me.combo2.TabIndex = 29
+        Me.comboAnsicht.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.comboAnsicht.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.comboAnsicht.FormattingEnabled = True
+        Me.comboAnsicht.Items.AddRange(New Object() {"Ansicht 'Ergebnis-Kompakt'", "Ansicht 'Alle Jahre'", "Ansicht 'Rechenweg'"})
+        Me.comboAnsicht.Location = New System.Drawing.Point(7, 43)
+        Me.comboAnsicht.Name = "comboAnsicht"
+        Me.comboAnsicht.Size = New System.Drawing.Size(160, 21)
+        Me.comboAnsicht.TabIndex = 29
         '
         'fg5
         '
@@ -145,25 +145,25 @@ Partial Class Ergebnisse
         Me.Label2.TabIndex = 28
         Me.Label2.Text = "Unternehmenswert"
         '
-        'Button1
+        'ButtonSchließen
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(863, 33)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(88, 31)
-        Me.Button1.TabIndex = 61
-        Me.Button1.Text = "Schließen"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.ButtonSchließen.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ButtonSchließen.Location = New System.Drawing.Point(863, 33)
+        Me.ButtonSchließen.Name = "ButtonSchließen"
+        Me.ButtonSchließen.Size = New System.Drawing.Size(88, 31)
+        Me.ButtonSchließen.TabIndex = 61
+        Me.ButtonSchließen.Text = "Schließen"
+        Me.ButtonSchließen.UseVisualStyleBackColor = True
         '
         'Ergebnisse
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(963, 655)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.ButtonSchließen)
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.fg5)
-        Me.Controls.Add(Me.combo2)
+        Me.Controls.Add(Me.comboAnsicht)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "Ergebnisse"
@@ -179,14 +179,14 @@ Partial Class Ergebnisse
     End Sub
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripExcel As System.Windows.Forms.ToolStripButton
-    Friend WithEvents Export As System.Windows.Forms.ToolStripButton
-    Friend WithEvents combo2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripPdf As System.Windows.Forms.ToolStripButton
+    Friend WithEvents comboAnsicht As System.Windows.Forms.ComboBox
     Friend WithEvents C1PdfDocument1 As C1.C1Pdf.C1PdfDocument
     Friend WithEvents fg5 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents UWertAnzeige As System.Windows.Forms.Label
-    Friend WithEvents p As System.Windows.Forms.ToolStripButton
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripDrucken As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ButtonSchließen As System.Windows.Forms.Button
     Friend WithEvents Book As C1.C1Excel.C1XLBook
 End Class

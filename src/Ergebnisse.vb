@@ -89,7 +89,7 @@ Public Class Ergebnisse
                 ' Setting the index raises SelectedIndexChanged, which builds the compact view
                 ' from the values stored above, so this must stay after them. If the index is
                 ' already 0, no event is raised.
-                combo2.SelectedIndex = 0
+                comboAnsicht.SelectedIndex = 0
             Else
                 UWertAnzeige.Text = Format(fgZ.Item(78, fgZ.Cols.Count - 1), "###,##0.00 €")
                 BarwertRentenphase = fgZ.Item(78, fgZ.Cols.Count - 1) - fgZ.Item(78, Jahre)
@@ -100,7 +100,7 @@ Public Class Ergebnisse
                 kumBarwertSpeich = fgZ.Item(78, Jahre + 1)
                 Jahresangabe = fgZ.Item(0, Jahre + 1) & " ff."
                 Jahresangabespeich = fgZ.Item(0, Jahre + 1)
-                combo2.SelectedIndex = 0
+                comboAnsicht.SelectedIndex = 0
             End If
             fg5.Select(0, 0, 0, 0)
         Catch
@@ -119,7 +119,7 @@ Public Class Ergebnisse
         End Try
     End Sub
 
-    Private Sub Export_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Export.Click
+    Private Sub ToolStripPdf_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripPdf.Click
         Try
             Dim vcolPage As Integer
             Dim vrow As Integer
@@ -165,7 +165,7 @@ Public Class Ergebnisse
         Me.Width = Form1.Width
     End Sub
 
-    Private Sub combo2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles combo2.SelectedIndexChanged
+    Private Sub comboAnsicht_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboAnsicht.SelectedIndexChanged
         Try
             ' Earlier views hid rows and columns by setting their size to 0, so every view first
             ' restores the default sizes.
@@ -180,7 +180,7 @@ Public Class Ergebnisse
             fg5.Width = 935
 
             If Gesform = 0 Then
-                If combo2.SelectedIndex = 1 Then
+                If comboAnsicht.SelectedIndex = 1 Then
                     ' The plain year values go back into column Jahre+1, replacing the
                     ' continuation-phase values written by the compact view.
                     fg5.Item(62, Jahre + 1) = kumBarwertSpeich
@@ -197,7 +197,7 @@ Public Class Ergebnisse
                         fg5.Rows(i).Height = 0
                     Next
 
-                ElseIf combo2.SelectedIndex = 0 Then
+                ElseIf comboAnsicht.SelectedIndex = 0 Then
                     ' The first column is 250 wide and each of the Jahre+1 visible data columns is
                     ' 110 wide. For example, Jahre = 5 gives 275 + 6 * 110 = 935.
                     fg5.Width = 275 + ((Jahre + 1) * 110)
@@ -220,7 +220,7 @@ Public Class Ergebnisse
                         fg5.Cols(j).Width = 0
                     Next
 
-                ElseIf combo2.SelectedIndex = 2 Then
+                ElseIf comboAnsicht.SelectedIndex = 2 Then
                     fg5.Item(62, Jahre + 1) = kumBarwertSpeich
                     fg5.Item(61, Jahre + 1) = barwertspeich
                     fg5.Item(60, Jahre + 1) = FaktorSpeich
@@ -235,7 +235,7 @@ Public Class Ergebnisse
 
                 End If
             Else
-                If combo2.SelectedIndex = 1 Then
+                If comboAnsicht.SelectedIndex = 1 Then
                     fg5.Item(78, Jahre + 1) = kumBarwertSpeich
                     fg5.Item(77, Jahre + 1) = barwertspeich
                     fg5.Item(76, Jahre + 1) = FaktorSpeich
@@ -246,7 +246,7 @@ Public Class Ergebnisse
                     For i = 28 To 68
                         fg5.Rows(i).Height = 0
                     Next
-                ElseIf combo2.SelectedIndex = 0 Then
+                ElseIf comboAnsicht.SelectedIndex = 0 Then
                     fg5.Width = 275 + ((Jahre + 1) * 110)
                     fg5.Item(78, Jahre + 1) = UWert
                     fg5.Item(77, Jahre + 1) = BarwertRentenphase
@@ -261,7 +261,7 @@ Public Class Ergebnisse
                     For j = Jahre + 2 To fg5.Cols.Count - 1
                         fg5.Cols(j).Width = 0
                     Next
-                ElseIf combo2.SelectedIndex = 2 Then
+                ElseIf comboAnsicht.SelectedIndex = 2 Then
                     fg5.Item(78, Jahre + 1) = kumBarwertSpeich
                     fg5.Item(77, Jahre + 1) = barwertspeich
                     fg5.Item(76, Jahre + 1) = FaktorSpeich
@@ -285,13 +285,13 @@ Public Class Ergebnisse
         End Try
     End Sub
 
-    Private Sub p_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.Click
+    Private Sub ToolStripDrucken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripDrucken.Click
         ' Druckformatierung sets docname and Fußzeile, which drucken reads, so it must run first.
         Druckformatierung()
         drucken()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub ButtonSchließen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSchließen.Click
         Me.Close()
     End Sub
 

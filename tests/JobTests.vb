@@ -251,11 +251,11 @@ Public Class JobTests
                                    ' Compact: the second column sums the continuation phase,
                                    ' 145.680,66 - 74.211,50 = 71.469,16.
                                    kompakt = {erg.fg5(0, 2), erg.fg5(77, 2), erg.fg5.Rows(30).Height}
-                                   erg.combo2.SelectedIndex = 1
+                                   erg.comboAnsicht.SelectedIndex = 1
                                    alle = {erg.fg5(0, 2), erg.fg5(78, 1), erg.fg5.Rows(30).Height}
-                                   erg.combo2.SelectedIndex = 2
+                                   erg.comboAnsicht.SelectedIndex = 2
                                    rechenweg = {erg.fg5.Rows(30).Height, erg.fg5.Rows(40).Height, erg.UWertAnzeige.Text}
-                                   erg.Button1.PerformClick()
+                                   erg.ButtonSchließen.PerformClick()
                                    offen = erg.Visible
                                End Sub)
             Assert.Equal(New Object() {"2015 ff.", 71469.16D, 0}, New Object() {kompakt(0), Math.Round(CDec(kompakt(1)), 2), kompakt(2)})
@@ -295,8 +295,8 @@ Public Class JobTests
             Dim titel As String = ""
             BerechnenLassen(f, Sub(erg)
                                    erg.BeginInvoke(New MethodInvoker(Sub()
-                                                                       erg.p.PerformClick()
-                                                                       erg.Button1.PerformClick()
+                                                                       erg.ToolStripDrucken.PerformClick()
+                                                                       erg.ButtonSchließen.PerformClick()
                                                                    End Sub))
                                End Sub,
                                Sub(vorschau)
@@ -332,7 +332,7 @@ Public Class JobTests
     <Fact>
     Sub PdfExport_schreibt_die_Tabelle_als_PDF_und_oeffnet_es()
         Dim datei As String = (Pdf_Speicherort & ".pdf").Replace("\", "/")
-        Assert.Equal(datei, Exportieren(datei, Function(e) e.Export))
+        Assert.Equal(datei, Exportieren(datei, Function(e) e.ToolStripPdf))
         Dim pdf As String = File.ReadAllText(datei, Text.Encoding.ASCII)
         Assert.StartsWith("%PDF", pdf)
         Assert.Single(Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b"))
@@ -357,7 +357,7 @@ Public Class JobTests
                                    erg.BeginInvoke(New MethodInvoker(Sub()
                                                                        erg.ToolStripExcel.PerformClick()
                                                                        fest = erg.fg5.Rows.Fixed + erg.fg5.Cols.Fixed
-                                                                       erg.Export.PerformClick()
+                                                                       erg.ToolStripPdf.PerformClick()
                                                                        erg.Close()
                                                                    End Sub))
                                End Sub, bestaetigen, bestaetigen)
