@@ -19,13 +19,13 @@ Partial Public Class Form1
             ' The second and third Combo1 entries both give rs = 2.
             If rs = 3 Then rs = 2
 
-            Dim F15 As Double
-            Dim F17 As Double
-            Dim F21 As Double
-            Dim F18 As Double
-            Dim F25 As Double 'GewStk
-            Dim F37 As Double
-            Dim F39 As Double
+            Dim Gewerbeertrag As Double
+            Dim Gewerbesteuer As Double
+            Dim Meßbetrag As Double
+            Dim Körperschaftsteuerbetrag As Double
+            Dim NutzbarerGewVerlustvortrag As Double
+            Dim NutzbarerKöStVerlustvortrag As Double
+            Dim Solizuschlag As Double
 
             'Kapitalisierung
             Unternehmenswert = 0 'löschen, da mehrfaches Berechnen möglich ist 
@@ -63,16 +63,16 @@ Partial Public Class Form1
                     fg4(31, z) = fg4(33, z - 1)
                 End If
 
-                Gewsteuer1.Gewsteuer(Rechenjahr, 1, fg4(24, z), fg1(6, pf), rs, F17, fg4(31, z), F21, F15, 0, 0, F25) 'Bemessungsgrundlage Gewerbeertrag wichtig: Wenn Gewinn und Verlustberechnung hinzugefügt wird darf Verlustvortrag nicht als Zielvariable genutzt werden 
-                fg4(26, z) = fg4(24, z) - F25 'Gewinn nach GewSt 
-                fg4(27, z) = F17
-                fg4(25, z) = F25 'Gewst-Zahlung 
+                Gewsteuer1.Gewsteuer(Rechenjahr, 1, fg4(24, z), fg1(6, pf), rs, Gewerbesteuer, fg4(31, z), Meßbetrag, Gewerbeertrag, 0, 0, NutzbarerGewVerlustvortrag) 'Bemessungsgrundlage Gewerbeertrag wichtig: Wenn Gewinn und Verlustberechnung hinzugefügt wird darf Verlustvortrag nicht als Zielvariable genutzt werden 
+                fg4(26, z) = fg4(24, z) - NutzbarerGewVerlustvortrag 'Gewinn nach GewSt 
+                fg4(27, z) = Gewerbesteuer
+                fg4(25, z) = NutzbarerGewVerlustvortrag
 
 
                 ' A positive base reduces the carryforward by the tax paid, and a loss adds its
                 ' absolute value.
                 If fg4(24, z) > 0 Then
-                    fg4(32, z) = -F25 'GewerbeSteuer-Zahlung als Negative im Verlustvortrag 
+                    fg4(32, z) = -NutzbarerGewVerlustvortrag 'Verbrauch als Negative im Verlustvortrag
                 Else
                     fg4(32, z) = Math.Abs(fg4(24, z))
                 End If
@@ -92,8 +92,8 @@ Partial Public Class Form1
                     fg4(46, z) = fg4(48, z - 1)
                 End If
 
-                Körperschaftsteuer.KöSteuerberechnen(Rechenjahr, 0, fg4(39, z), fg4(39, z), fg4(46, z), 0, F18, F39, F37, 0) 'Körperschaftsteuer
-                fg4(40, z) = F37
+                Körperschaftsteuer.KöSteuerberechnen(Rechenjahr, 0, fg4(39, z), fg4(39, z), fg4(46, z), 0, Körperschaftsteuerbetrag, Solizuschlag, NutzbarerKöStVerlustvortrag, 0) 'Körperschaftsteuer
+                fg4(40, z) = NutzbarerKöStVerlustvortrag
                 'Solidaritätszuschlag von KöSt.
                 fg4(41, z) = fg4(39, z) - fg4(40, z)
                 fg4(42, z) = fg4(41, z) * fg1(5, pf) / 100
@@ -104,7 +104,7 @@ Partial Public Class Form1
 
                 'Vortrag für Körperschaftsteuer
                 If fg4(39, z) > 0 Then
-                    fg4(47, z) = -F37
+                    fg4(47, z) = -NutzbarerKöStVerlustvortrag
                 Else
                     fg4(47, z) = Math.Abs(fg4(39, z))
                 End If

@@ -5,10 +5,10 @@ Partial Public Class Form1
 
     Private Sub PersRechnen()
         Dim Steuerart As Integer
-        Dim Gewstsatz As Double
-        Dim Steuerst As Double
-        Dim Gewst As Double
-        Dim Körperst As Double
+        Dim Gewerbesteuer As Double
+        Dim Meßbetrag As Double
+        Dim Gewerbeertrag As Double
+        Dim NutzbarerGewVerlustvortrag As Double
         Dim NutzbVerlustvortragsaldo As Double
         Dim i As Integer
 
@@ -55,15 +55,16 @@ Partial Public Class Form1
                     fg4(31, z) = (fg4(33, z - 1))
                 End If
 
-                Gewsteuer(Rechenjahr, 1, fg4(24, z), fg1(6, i), Steuerart, Gewstsatz, fg4(31, z), Steuerst, Gewst, 0, 0, Körperst)
+                Gewsteuer(Rechenjahr, 1, fg4(24, z), fg1(6, i), Steuerart, Gewerbesteuer, fg4(31, z), Meßbetrag, Gewerbeertrag, 0, 0, NutzbarerGewVerlustvortrag)
 
-                fg4(26, z) = fg4(24, z) - Körperst
-                fg4(27, z) = Gewstsatz
-                fg4(25, z) = Körperst
+                fg4(26, z) = fg4(24, z) - NutzbarerGewVerlustvortrag
+                fg4(27, z) = Gewerbesteuer
+                fg4(25, z) = NutzbarerGewVerlustvortrag
 
-                ' A profit lowers the balance by Körperst; a loss adds its absolute value.
+                ' A profit lowers the balance by NutzbarerGewVerlustvortrag; a loss adds its absolute
+                ' value.
                 If (fg4(24, z)) > 0 Then
-                    fg4(32, z) = -Körperst
+                    fg4(32, z) = -NutzbarerGewVerlustvortrag
                 Else
                     fg4(32, z) = Abs(fg4(24, z))
                 End If
@@ -112,11 +113,11 @@ Partial Public Class Form1
                     If fg4(57, z) < 0 Then fg4(57, z) = 0
                 End If
 
-                ' Row 58 is 3.8 times Steuerst, capped by row 57 and by Gewstsatz, floored at 0;
-                ' e.g. Steuerst 1,000 gives 3,800, cut to 2,500 if row 57 is 2,500.
-                fg4(58, z) = 3.8 * Steuerst
+                ' Row 58 is 3.8 times Meßbetrag, capped by row 57 and by Gewerbesteuer, floored at
+                ' 0; e.g. Meßbetrag 1,000 gives 3,800, cut to 2,500 if row 57 is 2,500.
+                fg4(58, z) = 3.8 * Meßbetrag
                 If fg4(58, z) > fg4(57, z) Then fg4(58, z) = fg4(57, z)
-                If fg4(58, z) > Gewstsatz Then fg4(58, z) = Gewstsatz
+                If fg4(58, z) > Gewerbesteuer Then fg4(58, z) = Gewerbesteuer
                 If fg4(58, z) < 0 Then fg4(58, z) = 0
 
                 fg4(59, z) = fg4(57, z) - fg4(58, z) ' zu versteuerndes Einkommen
@@ -133,7 +134,7 @@ Partial Public Class Form1
 
                 fg4(65, z) = fg4(63, z) + fg4(64, z)
 
-                ' Row 27 holds the Gewstsatz written above, so it must be set before this line.
+                ' Row 27 holds the Gewerbesteuer written above, so it must be set before this line.
                 fg4(68, z) = fg4(15, z) - fg4(27, z)
                 If z = 1 Then
                     fg4(69, z) = HBVortrag.Value
