@@ -50,7 +50,7 @@ Public Class FlexPdfCreator
         Dim i As Integer
         Dim pdf As C1PdfDocument
         Dim nochmal As Boolean
-        Dim nummer As Integer = 0, s As String = Excel_Speicherort
+        Dim nummer As Integer = 0
 
         Try
             pdf = New C1PdfDocument
@@ -114,7 +114,7 @@ Hier:
             ' Only shrinks, never enlarges; e.g. printable width 468 and widest image 936 give
             ' 0.5, and taking the smaller scale keeps the aspect ratio.
             If scaleX < 1 OrElse scaleY < 1 Then
-                _zoom = CSng(Math.Min(scaleX, scaleY) * 1.0)
+                _zoom = Math.Min(scaleX, scaleY)
             End If
         End If
 
@@ -132,7 +132,6 @@ Hier:
             FooterRect.Width = 500
             FooterRect.Height = 50
         End If
-        Dim text As String = "Some long string to be rendered into a small rectangle. "
         Dim fmt As New StringFormat()
         ' left aligned, vertically centered
         fmt.Alignment = StringAlignment.Near

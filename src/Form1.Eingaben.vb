@@ -20,9 +20,9 @@ Partial Public Class Form1
             ' Columns 1 to Planjahre + 1 stay visible: the plan years plus one column for the
             ' years after the plan.
             For i = 1 To z + 2
-                fg1.Cols(i).Width = CInt("110")
-                fg2.Cols(i).Width = CInt("110")
-                fg3.Cols(i).Width = CInt("110")
+                fg1.Cols(i).Width = 110
+                fg2.Cols(i).Width = 110
+                fg3.Cols(i).Width = 110
             Next i
             For i = z + 3 To fg1.Cols.Count - 1
                 fg1.Cols(i).Width = 0
@@ -107,8 +107,7 @@ Partial Public Class Form1
 
     Public Sub fg1_KeyPressEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fg1.KeyPressEdit
         Try
-            Dim l As Object, b As Integer, k As Integer
-            l = Asc(e.KeyChar)
+            Dim k As Integer
             fg1.Styles.Focus.BackColor = Color.White
             ' Only rows 2 to 6 take input. Keys in any other row are discarded.
             If e.Row = 2 Or e.Row = 3 Or e.Row = 4 Or e.Row = 5 Or e.Row = 6 Then
@@ -124,7 +123,6 @@ Partial Public Class Form1
                             Exit Sub
                         End If
 
-                        b = Len(inhalt)
                         For k = 0 To Len(inhalt) - 1
                             If inhalt.Substring(k, 1) = "," Then
                                 e.Handled = True
@@ -178,8 +176,7 @@ Partial Public Class Form1
 
     Public Sub fg2_KeyPressEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fg2.KeyPressEdit
         Try
-            Dim l As Object, b As Integer, k As Integer
-            l = Asc(e.KeyChar)
+            Dim k As Integer
             ' Rows other than 2 take unsigned numbers, only up to maxspalte. Columns beyond it are
             ' derived and get the status message below.
             If e.Row >= 0 And e.Row <> 2 And e.Col <= maxspalte Then
@@ -192,7 +189,6 @@ Partial Public Class Form1
                             Exit Sub
                         End If
 
-                        b = Len(inhalt)
                         For k = 0 To Len(inhalt) - 1
                             If inhalt.Substring(k, 1) = "," Then
                                 e.Handled = True
@@ -217,7 +213,6 @@ Partial Public Class Form1
                             Exit Sub
                         End If
 
-                        b = Len(inhalt)
                         For k = 0 To Len(inhalt) - 1
                             If inhalt.Substring(k, 1) = "-" Then
                                 e.Handled = True
@@ -366,8 +361,7 @@ Partial Public Class Form1
 
     Public Sub fg3_KeyPressEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles fg3.KeyPressEdit
         Try
-            Dim l As Object, b As Integer, k As Integer
-            l = Asc(e.KeyChar)
+            Dim k As Integer
             fg3.Styles.Focus.BackColor = Color.White
             ' These rows accept unsigned numbers up to maxspalte. Row 4 is handled separately
             ' because it may carry a leading minus.
@@ -382,7 +376,6 @@ Partial Public Class Form1
                                 Exit Sub
                             End If
 
-                            b = Len(inhalt)
                             For k = 0 To Len(inhalt) - 1
                                 If inhalt.Substring(k, 1) = "," Then
                                     e.Handled = True
@@ -406,7 +399,6 @@ Partial Public Class Form1
                             Exit Sub
                         End If
 
-                        b = Len(inhalt)
                         For k = 0 To Len(inhalt) - 1
                             If inhalt.Substring(k, 1) = "-" Then
                                 e.Handled = True
