@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 Public Class ExcelCreator
-    Private y As New SaveFileDialog
+    Private Speicherdialog As New SaveFileDialog
     Dim dateiname As String = ""
     Sub New()
 
@@ -12,11 +12,11 @@ Public Class ExcelCreator
         fgE.Rows.Fixed = 0
         fgE.Cols.Fixed = 0
         Try
-            y.Filter = "(*.XLS)|*.XLS"
-            If y.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Speicherdialog.Filter = "(*.XLS)|*.XLS"
+            If Speicherdialog.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-                fgE.SaveGrid(y.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
-                dateiname = y.FileName
+                fgE.SaveGrid(Speicherdialog.FileName, FileFormatEnum.Excel, FileFlags.AsDisplayed)
+                dateiname = Speicherdialog.FileName
                 MitStandardprogrammÖffnen(dateiname)
             End If
         Catch

@@ -8,7 +8,7 @@ Imports C1.C1Excel
 ''' footer on every page.
 ''' </summary>
 Public Class FlexPdfCreator
-    Dim y As SaveFileDialog = New SaveFileDialog
+    Dim Speicherdialog As SaveFileDialog = New SaveFileDialog
     Private dateiname As String = ""
     Dim Headline As String
     Dim Fuß_Zeile As String

@@ -422,7 +422,7 @@ Partial Public Class Form1
 
             'Berechnung des Wirtschaftssteuervortrages Hebesatz berechnen 
 
-            HBERgebnis()
+            HBErgebnis()
 
             ' Berechnung der Verkäuferkapitalgesellschaft
             If Combo1.SelectedIndex = 0 Then

@@ -211,7 +211,7 @@ Partial Public Class Form1
 #End Region
 
 #Region "Handelsbilanzergebnis vor Steuern"
-    Private Sub HBERgebnis()
+    Private Sub HBErgebnis()
         Try
             If combo3.SelectedIndex = 0 Then
                 ' Index 0 stands for an open-ended horizon, which is approximated by 300 yearly
